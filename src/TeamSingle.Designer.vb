@@ -104,7 +104,7 @@ Partial Class TeamSingle
         'Info
         '
         Me.Info.AutoSize = True
-        Me.Info.Location = New System.Drawing.Point(102, 144)
+        Me.Info.Location = New System.Drawing.Point(102, 120)
         Me.Info.Name = "Info"
         Me.Info.Size = New System.Drawing.Size(0, 13)
         Me.Info.TabIndex = 9

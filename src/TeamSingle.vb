@@ -65,7 +65,7 @@ Public Class TeamSingle
         ' The hidden lg box carries the league to teamgen_Click.
         lg.Text = ts2
     End Sub
-    Private Sub YearSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeamSelect.SelectedIndexChanged
+    Private Sub YearSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles YearSelect.SelectedIndexChanged
         'This shows the info in the label next to the create button.
         Dim ts As String = TeamSelect.SelectedItem
         Dim ds2 As DataSet = Nothing
@@ -100,15 +100,12 @@ Public Class TeamSingle
         End If
         If y = 1 Then
             y = y & "st"
-        End If
-        If y = 2 Then
+        ElseIf y = 2 Then
             y = y & "nd"
-        End If
-        If y = 3 Then
+        ElseIf y = 3 Then
             y = y & "rd"
-        End If
         ' Every rank above 3 takes "th", which also covers 11, 12 and 13.
-        If y > 3 Then
+        ElseIf y > 3 Then
             y = y & "th"
         End If
         ' For example, 95 wins and 67 losses at rank 1 in league "AL", division "E" gives "95-67

@@ -4,6 +4,40 @@ Imports System.IO
 
 Module common
 
+    ' The database file and the output folder, shared by every form and module.
+    Public dbpath As String
+    Public outpath As String
+
+    '******************************************************************************************************
+    Sub readconfig()
+
+        ' tgparms.cfg in the working directory holds the database path on line 1 and the output
+        ' path on line 2, the order config's Save writes. Without the file both keep their values.
+        If File.Exists("tgparms.cfg") Then
+            Dim lines() As String = File.ReadAllLines("tgparms.cfg")
+            dbpath = lines(0)
+            outpath = lines(1)
+        End If
+
+    End Sub
+
+    '******************************************************************************************************
+    Sub datagrabber(ByVal sql As String, ByVal dbpath As String, ByVal tablename As String, ByRef ds As DataSet, ByVal ParamArray values() As Object)
+
+        ' Runs sql on the SQLite file at dbpath through unixODBC's SQLite3 driver. values fill the
+        ' ? placeholders in order. ds is handed back as a new DataSet whose table tablename holds
+        ' this query's rows alone.
+        Using con As New Odbc.OdbcConnection("Driver={SQLite3};Database=" & dbpath)
+            Dim cmd As New Odbc.OdbcCommand(sql, con)
+            For Each v As Object In values
+                cmd.Parameters.AddWithValue("", v)
+            Next
+            ds = New DataSet
+            Dim da As New Odbc.OdbcDataAdapter(cmd)
+            da.Fill(ds, tablename)
+        End Using
+
+    End Sub
 
     '******************************************************************************************************
     Sub getnames(ByVal x As Integer, ByVal rawdata As DataSet, ByVal yr As Integer, ByVal tablename As String)

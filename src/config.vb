@@ -27,5 +27,7 @@ Public Class config
     End Sub
 
     Private Sub Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Close.Click
+        ' The button's field, named Close, hides Form.Close.
+        MyBase.Close()
     End Sub
 End Class
