@@ -40,6 +40,92 @@ Module common
     End Sub
 
     '******************************************************************************************************
+    Sub teamproc(ByVal ys As String, ByVal entry As String, ByVal league As String)
+
+        ' Generates the roster of one club and season. entry is "name - teamID - lgID", as listed
+        ' in TeamSingle. The hitters come first, then the pitchers, who copy their batting lines.
+        Dim teamid As String = Trim(Split(entry, "-")(1))
+        Dim yr As Integer = Val(ys)
+        Dim hdat As DataSet = Nothing
+        Dim fdat As DataSet = Nothing
+        Dim pdat As DataSet = Nothing
+        Dim tdat As DataSet = Nothing
+        Dim qdat As DataSet = Nothing
+        Dim q As Decimal = 0
+        Dim i, x, y, maxpos As Integer
+
+        processor.Show()
+
+        datagrabber("select * from Batting where teamID=? and yearID=?;", dbpath, "Hitters", hdat, teamid, yr)
+        x = hdat.Tables("Hitters").Rows.Count
+        createTHitter()
+        hdat.Tables.Add(THitter)
+        ' q is the league's hit-by-pitch rate that season, the baseline of the hbpc grades.
+        datagrabber("select sum(HBP) * 1.0 / (sum(AB) + sum(BB) + sum(HBP)) from Batting where lgID=? and yearID=?;", dbpath, "hbp", qdat, league, yr)
+        If Not IsDBNull(qdat.Tables("hbp").Rows(0).Item(0)) Then q = qdat.Tables("hbp").Rows(0).Item(0)
+        fillTHitter(x, hdat, q)
+        getnames(x, hdat, yr, "hitting")
+        datagrabber("select * from Fielding where teamID=? and yearID=?;", dbpath, "fielders", fdat, teamid, yr)
+        getfielding(x, fdat.Tables("fielders").Rows.Count, hdat, fdat)
+        fixof(x, hdat)
+        pozsort(x, hdat)
+
+        ' A club with games at DH (position 10) bats nine hitters; otherwise the pitcher bats ninth.
+        maxpos = 9
+        If fdat.Tables("fielders").Select("POS = 'DH'").Length > 0 Then maxpos = 10
+        For i = 2 To maxpos
+            findstart(x, i, hdat)
+        Next
+        bord(x, hdat, maxpos)
+
+        datagrabber("select * from Pitching where teamID=? and yearID=?;", dbpath, "Pitchers", pdat, teamid, yr)
+        y = pdat.Tables("Pitchers").Rows.Count
+        createTPitcher("pitching")
+        pdat.Tables.Add(TPitcher)
+        fillTPitcher(y, pdat)
+        getnames(y, pdat, yr, "pitching")
+        pitchhit(x, y, hdat, pdat)
+        pstart(y, pdat)
+        pcloser(y, pdat)
+        prest(y, pdat)
+
+        datagrabber("select * from Teams where teamID=? and yearID=?;", dbpath, "team", tdat, teamid, yr)
+        If TeamSingle.CB1.Checked Then
+            outfiler(pdat, hdat, y, x, maxpos, tdat)
+        Else
+            outfilerall(pdat, hdat, y, x, maxpos, tdat)
+        End If
+
+        ' The starting lineup window: each starter in the box of the position findstart gave him,
+        ' the rotation in slot order in SP and the closer.
+        Dim pname(10) As String
+        For i = 0 To x - 1
+            pname(hdat.Tables("hitting").Rows(i).Item("start")) = hdat.Tables("hitting").Rows(i).Item("first") & " " & hdat.Tables("hitting").Rows(i).Item("last")
+        Next
+        Starters.Catcher.Text = pname(2)
+        Starters.First.Text = pname(3)
+        Starters.Second.Text = pname(4)
+        Starters.Third.Text = pname(5)
+        Starters.SS.Text = pname(6)
+        Starters.LF.Text = pname(7)
+        Starters.CF.Text = pname(8)
+        Starters.RF.Text = pname(9)
+        Starters.DH.Text = pname(10)
+        Starters.SP.Items.Clear()
+        Starters.closer.Text = ""
+        For Each r As DataRow In pdat.Tables("pitching").Select("slot < 7", "slot")
+            If r.Item("slot") = 6 Then
+                Starters.closer.Text = r.Item("first") & " " & r.Item("last")
+            Else
+                Starters.SP.Items.Add(r.Item("first") & " " & r.Item("last"))
+            End If
+        Next
+        Starters.Show()
+
+    End Sub
+
+
+    '******************************************************************************************************
     Sub getnames(ByVal x As Integer, ByVal rawdata As DataSet, ByVal yr As Integer, ByVal tablename As String)
 
         ' Fills first, last, bat, throws and age in rows 0 through x - 1 of the named table, with
