@@ -284,13 +284,12 @@ Module pitching
 
         j = sarray.Length - 1
         l = 0
-        ' Scanning starts at index 6 of the innings order, so the six pitchers with most innings
-        ' get no bullpen slot here and keep their current slot, even 99.
-        For k = 6 To j
-            ' l counts already placed pitchers passed from index 6 on, keeping bullpen slots
-            ' consecutive: unplaced at index 6 gets 7, a starter at 7 makes l 1, so index 8 gets
-            ' 8.
-            slot = k + 1 - l
+        ' Every pitcher still at 99 gets a bullpen slot, whatever his place in the innings order.
+        For k = 0 To j
+            ' l counts already placed pitchers passed, keeping bullpen slots consecutive from 7:
+            ' with the six placed ones at indexes 0 to 5, index 6 gets 7; an unplaced one at
+            ' index 3 after three placed ones gets 7 as well.
+            slot = k + 7 - l
             For i = 0 To x - 1
                 If (sarray(k).Item("pid") = rawdat.Tables("pitching").Rows(i).Item("pid")) Then
                     If rawdat.Tables("pitching").Rows(i).Item("slot") = 99 Then
