@@ -825,7 +825,7 @@ Module common
                     ' 0.75 becomes 075 through the zero prefix below. 0 becomes 000. Anything from
                     ' 10.00 up is capped at 999.
                     n = n * 100
-                    Decimal.Floor(n)
+                    n = Decimal.Floor(n)
                     If n > 999 Then
                         n = 999
                     End If
@@ -1816,7 +1816,7 @@ Module common
                     ' ERA in hundredths, capped at 999. For example, 3.45 gives 345, 0.75 gives
                     ' 075 and 12.00 gives 999.
                     n = n * 100
-                    Decimal.Floor(n)
+                    n = Decimal.Floor(n)
                     If n > 999 Then
                         n = 999
                     End If
@@ -2547,7 +2547,7 @@ Module common
                     ' Same ERA rule as the 25-man file: hundredths in three characters, capped at
                     ' 999, with 0 written as 000.
                     n = n * 100
-                    Decimal.Floor(n)
+                    n = Decimal.Floor(n)
                     If n > 999 Then
                         n = 999
                     End If

@@ -17,8 +17,8 @@ Public Class RosterRuleTests
         Next
     End Sub
 
-    ' The hand is lowered when throws and bats differ; ERA is in hundredths, 10.80 capped at 999
-    ' and 0.90 padded to 090; an NL pitcher carries his own batting line.
+    ' The hand is lowered when throws and bats differ; ERA is in hundredths, 10.80 capped at 999,
+    ' 0.90 padded to 090 and 3.857142... cut to 385; an NL pitcher carries his own batting line.
     <Fact>
     Public Sub PitcherLinesCarryHandEraAndTheirOwnBatting()
         Dim lines As String() = Create("Harbor Gulls - HBG - AL", "1975", False, "1975AHBG-E.dat")
@@ -26,7 +26,8 @@ Public Class RosterRuleTests
             "27    01 Caldwell, John    190 185          17  66 120 379 l  12 10  0  29  29      0   0  0   0   0 ",
             "24    01 Tanner, Rick       90  70           5  30  85 200 r   6  3 30  60   0      0   0  0   0   0 ",
             "23    01 Unglaub, Art       40  65           8  25  20 999 R   1  2  0  25   0      0   0  0   0   0 ",
-            "20    01 Wexler, Cecil      30  20           1   8  25 090 R   1  0  1  20   0      0   0  0   0   0 "}
+            "20    01 Wexler, Cecil      30  20           1   8  25 090 R   1  0  1  20   0      0   0  0   0   0 ",
+            "22    01 Ellis, Chet        70  72           7  25  45 385 R   4  4  3  45   0      0   0  0   0   0 "}
             Assert.Contains(expected, lines)
         Next
         lines = Create("Prairie Larks - PRL - NL", "1975", False, "1975NPRL-E.dat")
