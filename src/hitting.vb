@@ -588,7 +588,7 @@ Module hitting
         Dim pos As String = Nothing
         Dim gms As String = Nothing
         Dim value As String
-        Dim row As Integer = 0
+        Dim row As Integer = -1
         Dim bg As Integer = 0
 
 
@@ -642,6 +642,9 @@ Module hitting
                 End If
 
 
+                ' Should no one free have games at x, the first free row that is not mainly a
+                ' pitcher takes the position.
+                If row < 0 And rawdat.Tables("hitting").Rows(cp).Item("start") < 1 And rawdat.Tables("hitting").Rows(cp).Item("p1") <> 1 Then row = cp
                 ' Empty slots (0) are skipped. Games must exceed bg strictly, so ties keep the row
                 ' found first. Because bg starts at 0, a position played in no games never
                 ' qualifies.

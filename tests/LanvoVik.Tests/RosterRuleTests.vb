@@ -35,7 +35,8 @@ Public Class RosterRuleTests
     End Sub
 
     ' Two catchers tie at 50 games and the first listed starts; the 1B with 100 games is already
-    ' the catcher, so the one with 80 starts there.
+    ' the catcher, so the one with 80 starts there; nobody played 2B, so the one still free
+    ' starts there, and the catcher keeps his place.
     <Fact>
     Public Sub FindstartPicksMostGamesKeepsTheFirstOfATieAndStartsNobodyTwice()
         Dim ds As New DataSet
@@ -54,6 +55,7 @@ Public Class RosterRuleTests
         Next
         findstart(3, 2, ds)
         findstart(3, 3, ds)
-        Assert.Equal({"2", "3", "0"}, THitter.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("start"))))
+        findstart(3, 4, ds)
+        Assert.Equal({"2", "3", "4"}, THitter.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("start"))))
     End Sub
 End Class
