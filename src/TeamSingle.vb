@@ -31,7 +31,7 @@ Public Class TeamSingle
             For r = 0 To t - 1
                 t1 = (CStr(ds2.Tables("TInfo").Rows(r).Item(0)))
                 ' Each entry is "name - teamID - lgID". The selection handlers split it on "-" and
-                ' read the teamID and league by position.
+                ' read the teamID and league from the end, so a name holding "-" does no harm.
                 t2 = (ds2.Tables("TInfo").Rows(r).Item(3) & " - " & ds2.Tables("TInfo").Rows(r).Item(1) & " - " & t1)
                 TeamSelect.Items.Add(t2)
             Next r
@@ -50,8 +50,8 @@ Public Class TeamSingle
         Dim y As String = Nothing
         Dim sql, x, ts2 As String
         Dim s As Array = Split(ts, "-")
-        x = Trim(s(1))
-        ts2 = Trim(s(2))
+        x = Trim(s(UBound(s) - 1))
+        ts2 = Trim(s(UBound(s)))
         Dim t, r As Integer
         ' Single quotes are doubled so the teamID stays inside the SQL string literal.
         sql = "SELECT yearID, teamID from Teams where teamID='" & Replace(x, "'", "''") & "';"
@@ -72,8 +72,8 @@ Public Class TeamSingle
         Dim x, sql, dn, lid, y As String
         Dim s As Array = Split(ts, "-")
         Dim sd As String
-        x = Trim(s(1))
-        lid = Trim(s(2))
+        x = Trim(s(UBound(s) - 1))
+        lid = Trim(s(UBound(s)))
         Dim pk, wk As Integer
         sd = YearSelect.SelectedItem
         ' With no year chosen, SelectedItem is Nothing, which VB compares equal to "", so the
@@ -98,7 +98,9 @@ Public Class TeamSingle
         Else
             y = ds2.Tables("info").Rows(0).Item(5)
         End If
-        If y = 1 Then
+        ' Without a rank there is no suffix.
+        If y = "" Then
+        ElseIf y = 1 Then
             y = y & "st"
         ElseIf y = 2 Then
             y = y & "nd"

@@ -44,7 +44,8 @@ Module common
 
         ' Generates the roster of one club and season. entry is "name - teamID - lgID", as listed
         ' in TeamSingle. The hitters come first, then the pitchers, who copy their batting lines.
-        Dim teamid As String = Trim(Split(entry, "-")(1))
+        Dim parts() As String = Split(entry, "-")
+        Dim teamid As String = Trim(parts(UBound(parts) - 1))
         Dim yr As Integer = Val(ys)
         Dim hdat As DataSet = Nothing
         Dim fdat As DataSet = Nothing

@@ -22,6 +22,8 @@ Public Class config
         arq.WriteLine(dbpath)
         arq.WriteLine(outpath)
         arq.Close()
+        Me.Label3.Text = dbpath
+        Me.Label4.Text = outpath
         Me.Update()
 
     End Sub

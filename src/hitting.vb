@@ -240,7 +240,7 @@ Module hitting
 
         Dim ncdef As DataColumn  ' column 46
         ncdef = New DataColumn("def")
-        ncass.DataType = Type.GetType("System.Int16")
+        ncdef.DataType = Type.GetType("System.Int16")
         THitter.Columns.Add(ncdef)
 
         Dim nclp As DataColumn ' column 47
@@ -401,6 +401,8 @@ Module hitting
                 totpitch = rawdat.Tables("hitting").Rows(i).Item("ab") + rawdat.Tables("hitting").Rows(i).Item("bb") + rawdat.Tables("hitting").Rows(i).Item("hbp")
 
                 avg = rawdat.Tables("hitting").Rows(i).Item("hbp") / totpitch
+                ' No plate appearances gives 0 / 0: the rate counts as 0.
+                If totpitch = 0 Then avg = 0
                 If avg >= (5 * q) Then
                     owstat = "A"
                 End If
