@@ -595,6 +595,9 @@ Module hitting
 
 
         For cp = 0 To n - 1
+            ' Should no one free have games at x, the first free row that is not mainly a pitcher
+            ' takes the position.
+            If row < 0 And rawdat.Tables("hitting").Rows(cp).Item("start") < 1 And rawdat.Tables("hitting").Rows(cp).Item("p1") <> 1 Then row = cp
             For csp = 1 To 9
 
                 ' Same as "p" & csp and "p" & csp & "g".
@@ -644,9 +647,6 @@ Module hitting
                 End If
 
 
-                ' Should no one free have games at x, the first free row that is not mainly a
-                ' pitcher takes the position.
-                If row < 0 And rawdat.Tables("hitting").Rows(cp).Item("start") < 1 And rawdat.Tables("hitting").Rows(cp).Item("p1") <> 1 Then row = cp
                 ' Empty slots (0) are skipped. Games must exceed bg strictly, so ties keep the row
                 ' found first. Because bg starts at 0, a position played in no games never
                 ' qualifies.
