@@ -1,5 +1,5 @@
 Public Class TeamSingle
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub TeamSingle_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'populate the team select listbox
         Dim ds2 As DataSet
         Dim i, t, r As Integer
@@ -65,7 +65,7 @@ Public Class TeamSingle
         ' The hidden lg box carries the league to teamgen_Click.
         lg.Text = ts2
     End Sub
-    Private Sub YearSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles YearSelect.SelectedIndexChanged
+    Private Sub YearSelect_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles YearSelect.SelectedIndexChanged
         'This shows the info in the label next to the create button.
         Dim ts As String = TeamSelect.SelectedItem
         Dim ds2 As DataSet = Nothing

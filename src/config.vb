@@ -7,7 +7,7 @@ Public Class config
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Save.Click
+    Private Sub Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Save.Click
         ' An empty box keeps the current path.
         If datapath.Text <> "" Then dbpath = datapath.Text
 
