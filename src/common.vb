@@ -725,7 +725,7 @@ Module common
         Dim rot As Integer = 11
         ' The pitching count is kept here because the pitchers written after the reserve hitters
         ' run from slot rot up to this value.
-        Dim originalntrasactions As Integer = y
+        Dim pitchercount As Integer = y
         ' rot bounds the main pitching section to slots 1 through rot - 1, so at most ten pitchers
         ' appear there. With y 14, slots 1 to 10 go here and 11 to 14 follow the reserves. With y
         ' 7, rot becomes 7, slots 1 to 6 go here and slot 7 follows the reserves.
@@ -1731,12 +1731,12 @@ Module common
         Next c
 
         'write the rest starters
-        For c = rot To originalntrasactions
+        For c = rot To pitchercount
             ' Pitchers with slot rot through y are written here, after the reserve hitters and
             ' with no pitching header of their own. Between this loop and the first pitching loop,
             ' every slot from 1 to y is covered once. A row whose slot is outside 1 through y is
             ' written in neither loop.
-            For i = 0 To originalntrasactions - 1
+            For i = 0 To pitchercount - 1
                 If pdat.Tables("pitching").Rows(i).Item("slot") = c Then
                     af = pdat.Tables("pitching").Rows(i).Item("age")
                     ae = af
