@@ -2,8 +2,7 @@ Public Class TeamSingle
     Private Sub TeamSingle_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'populate the team select listbox
         Dim ds2 As DataSet
-        Dim i, t, r As Integer
-        Dim strfn As String = Nothing
+        Dim t, r As Integer
         Dim sql, t1, t2 As String
         readconfig()
 
@@ -20,8 +19,6 @@ Public Class TeamSingle
             datagrabber(sql, dbpath, "Franchises", Franchises)
 
             ds2 = Nothing
-            Dim sk As String = Nothing
-            Dim dk As Integer = Nothing
 
             ' Distinct runs over all four columns, so a club listed under several names or leagues
             ' gets one entry for each.

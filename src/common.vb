@@ -193,7 +193,6 @@ Module common
         ' to ten pitchers, the bench (bord from 50), then the reserve hitters and the remaining
         ' pitchers after "### Reserves". x is the number of hitting rows and y the number of
         ' pitching rows scanned, and neither may exceed its table's row count.
-        Dim h As Integer
         Dim a As String
         Dim b As Integer
         Dim c As Integer
@@ -201,23 +200,17 @@ Module common
         Dim e As Integer
         Dim f As String
         Dim g As Integer
-        Dim h2 As String
         Dim i As Integer
         Dim j As String
         Dim k As Integer
-        Dim l As String
         Dim m As String
         Dim n As String
-        Dim o As String
-        Dim p As String
         Dim q As Integer
         Dim writer As StreamWriter
         Dim file As String
-        Dim r As Integer
         Dim s As String
         Dim t As Integer
         Dim u As String
-        Dim v As Integer
         Dim w As String
         Dim z As Integer
         Dim aa As String
@@ -230,22 +223,13 @@ Module common
         Dim ag As String
         Dim ah As Integer
         Dim ai As String
-        Dim aj As Integer
-        Dim ak As String
-        Dim al As String
         Dim am As String
         Dim an As Integer
         Dim ao As String
-        Dim ap As Integer
-        Dim aq As String
-        Dim ar As String
-        Dim as1 As Integer
         Dim at As String
         Dim au As Integer
         Dim av As String
         Dim aw As Integer
-        Dim ax As String
-        Dim ay As String
         Dim az As String
         Dim ba As Integer
         Dim bb As String
@@ -256,7 +240,6 @@ Module common
         Dim teamid As String
         ' teampos starts as Nothing, which concatenates as an empty string.
         teampos = Nothing
-        h = Nothing
         ai = Nothing
         Dim divid As String
         ' Only the first row of the team table is read, so tdat must hold at least one row.
@@ -1958,7 +1941,6 @@ Module common
         ' Writes the every-player file. It uses the same header and lineup as the 25-man file,
         ' then all pitchers with slot 1 through y in one section, then every hitter with bord 50
         ' through 49 + x under Bench. There is no reserves part and no 25-player limit.
-        Dim h As Integer
         Dim a As String
         Dim b As Integer
         Dim c As Integer
@@ -1966,23 +1948,17 @@ Module common
         Dim e As Integer
         Dim f As String
         Dim g As Integer
-        Dim h2 As String
         Dim i As Integer
         Dim j As String
         Dim k As Integer
-        Dim l As String
         Dim m As String
         Dim n As String
-        Dim o As String
-        Dim p As String
         Dim q As Integer
         Dim writer As StreamWriter
         Dim file As String
-        Dim r As Integer
         Dim s As String
         Dim t As Integer
         Dim u As String
-        Dim v As Integer
         Dim w As String
         Dim z As Integer
         Dim aa As String
@@ -1995,22 +1971,13 @@ Module common
         Dim ag As String
         Dim ah As Integer
         Dim ai As String
-        Dim aj As Integer
-        Dim ak As String
-        Dim al As String
         Dim am As String
         Dim an As Integer
         Dim ao As String
-        Dim ap As Integer
-        Dim aq As String
-        Dim ar As String
-        Dim as1 As Integer
         Dim at As String
         Dim au As Integer
         Dim av As String
         Dim aw As Integer
-        Dim ax As String
-        Dim ay As String
         Dim az As String
         Dim ba As Integer
         Dim bb As String
@@ -2020,7 +1987,6 @@ Module common
         Dim lid As String
         Dim teamid As String
         teampos = Nothing
-        h = Nothing
         ai = Nothing
         Dim divid As String
         ' Only the first row of the team table is read.
