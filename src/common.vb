@@ -275,7 +275,7 @@ Module common
 
 
         ' The team name is made exactly 12 characters: shorter names are padded with spaces, and
-        ' longer ones are cut at 156.
+        ' longer ones are cut to 12.
         Do While Len(tname) < 12
             tname = tname + " "
         Loop
