@@ -26,7 +26,7 @@ Public Class TeamSingle
             datagrabber(sql, dbpath, "TInfo", ds2)
             t = ds2.Tables("TInfo").Rows.Count()
             For r = 0 To t - 1
-                t1 = (CStr(ds2.Tables("TInfo").Rows(r).Item(0)))
+                t1 = ds2.Tables("TInfo").Rows(r).Item(0)
                 ' Each entry is "name - teamID - lgID". The selection handlers split it on "-" and
                 ' read the teamID and league from the end, so a name holding "-" does no harm.
                 t2 = (ds2.Tables("TInfo").Rows(r).Item(3) & " - " & ds2.Tables("TInfo").Rows(r).Item(1) & " - " & t1)
